@@ -1,0 +1,3 @@
+Public Class PDFParser
+
+End Class
