@@ -84,7 +84,8 @@ Public Class Form1
 
             Dim page As PdfImportedPage
 
-            Dim writer As PdfCopy = New PdfCopy(dstDoc, New FileStream(outputFile, FileMode.Create))
+            fs = New FileStream(outputFile, FileMode.Create)
+            Dim writer As PdfCopy = New PdfCopy(dstDoc, fs)
             dstDoc.Open()
 
             ' Files are merged in the list's display order, so the list must be re-sorted before
@@ -111,6 +112,8 @@ Public Class Form1
             retval = True
         Catch ex As Exception
             errMsg = ex.Message()
+        Finally
+            If Not fs Is Nothing Then fs.Close()
         End Try
 
         Return retval

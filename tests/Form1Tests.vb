@@ -21,14 +21,15 @@ Public Class Form1Tests
     End Sub
 
     Private Function MakePdf(ByVal name As String, ByVal pages As Integer, ByVal size As Rectangle) As String
-        Dim file As String = Path.Combine(folder, name), doc As New Document(size)
-        PdfWriter.GetInstance(doc, New FileStream(file, FileMode.Create))
+        Dim file As String = Path.Combine(folder, name), doc As New Document(size), fs As New FileStream(file, FileMode.Create)
+        PdfWriter.GetInstance(doc, fs)
         doc.Open()
         For i As Integer = 1 To pages
             doc.NewPage()
             doc.Add(New Paragraph("Page " & i))
         Next
         doc.Close()
+        fs.Close()
         Return file
     End Function
 
@@ -90,6 +91,11 @@ Public Class Form1Tests
         args = {"", ""}
         Assert.False(CallForm("doMerge", args))
         Assert.NotEmpty(args(1).ToString())
+
+        File.WriteAllText(a, "no longer a PDF")
+        args = {output, ""}
+        Assert.False(CallForm("doMerge", args))
+        File.Open(output, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close()
     End Sub
 
     <Fact>
