@@ -23,14 +23,9 @@ Public Class Form1
     ''' multi-file add.
     ''' </summary>
     Private Function AddNewFileToInput(ByVal filePath As String) As Boolean
-        Dim pdfParser As New PDFParser(), reader As PdfReader, index As Integer, li As ListViewItem
-        Dim lstIndexes As ArrayList
+        Dim pdfParser As New PDFParser(), reader As PdfReader, li As ListViewItem
 
         reader = New PdfReader(filePath)
-
-        lstIndexes = New ArrayList()
-
-        lstIndexes.Clear()
 
         li = lstPDFInput.Items.Add((lstPDFInput.Items.Count + 1).ToString())
         li.SubItems.Add(filePath)
@@ -74,10 +69,8 @@ Public Class Form1
 
     Private Function doMerge(ByVal outputFile As String, ByRef errMsg As String) As Boolean
         Dim retval As Boolean = False, fs As FileStream, i As Integer, srcReader As PdfReader, li As ListViewItem
-        Dim pageIndex As Integer, srcDoc As Document
-        Dim srcB As PdfContentByte, w As PdfWriter, dstDoc As Document
-        Dim indexes As ArrayList, outputPageCount As Integer
-        Dim j As Integer
+        Dim srcDoc As Document
+        Dim dstDoc As Document
 
         Try
             dstDoc = New Document()
@@ -183,16 +176,14 @@ Public Class Form1
     ''' </summary>
     Sub ResortInputList()
         Dim newList As New SortedList()
-        Dim i As Integer = 0, li As ListViewItem
+        Dim i As Integer = 0
         Dim maxItms As Integer
 
         While i < lstPDFInput.Items.Count()
             i += 1
             For Each sli As ListViewItem In lstPDFInput.Items
                 If sli.Text = CStr(i) Then
-                    li = New ListViewItem()
-                    li = sli
-                    newList.Add(i, li)
+                    newList.Add(i, sli)
                 End If
             Next
         End While
