@@ -129,7 +129,7 @@ Public Class Form1
         End If
 
         Dim oldIndex As Integer = CInt(lstPDFInput.Items(e.Item()).Text())
-        changeIndex = CInt(e.Label().ToString())
+        changeIndex = CInt(e.Label)
 
         ' Clamp to the list. With 3 rows, "7" becomes 3 and "0" becomes 1.
         If changeIndex > lstPDFInput.Items.Count() Then
@@ -207,7 +207,7 @@ Public Class Form1
         ' Close the gap so numbers stay contiguous. Deleting #2 of 4 turns 3 and 4 into 2 and 3.
         For Each li In lstPDFInput.Items
             If CInt(li.Text()) > delIdx Then
-                li.Text = CInt(li.Text()) - (1.ToString())
+                li.Text = CInt(li.Text()) - 1
             End If
         Next
 
