@@ -23,7 +23,7 @@ Partial Class Form1
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.cmdDelItem = New System.Windows.Forms.Button
         Me.Label2 = New System.Windows.Forms.Label
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.cmdClear = New System.Windows.Forms.Button
         Me.cmdAddDir = New System.Windows.Forms.Button
         Me.cmdAddFiles = New System.Windows.Forms.Button
         Me.lstPDFInput = New System.Windows.Forms.ListView
@@ -47,7 +47,7 @@ Partial Class Form1
         '
         Me.GroupBox1.Controls.Add(Me.cmdDelItem)
         Me.GroupBox1.Controls.Add(Me.Label2)
-        Me.GroupBox1.Controls.Add(Me.Button1)
+        Me.GroupBox1.Controls.Add(Me.cmdClear)
         Me.GroupBox1.Controls.Add(Me.cmdAddDir)
         Me.GroupBox1.Controls.Add(Me.cmdAddFiles)
         Me.GroupBox1.Controls.Add(Me.lstPDFInput)
@@ -77,14 +77,14 @@ Partial Class Form1
         Me.Label2.Text = "Pages will be saved according to the display order below. Click the first column" & _
             " in a row to edit the page index."
         '
-        'Button1
+        'cmdClear
         '
-        Me.Button1.Location = New System.Drawing.Point(534, 225)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(72, 26)
-        Me.Button1.TabIndex = 3
-        Me.Button1.Text = "Clear"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.cmdClear.Location = New System.Drawing.Point(534, 225)
+        Me.cmdClear.Name = "cmdClear"
+        Me.cmdClear.Size = New System.Drawing.Size(72, 26)
+        Me.cmdClear.TabIndex = 3
+        Me.cmdClear.Text = "Clear"
+        Me.cmdClear.UseVisualStyleBackColor = True
         '
         'cmdAddDir
         '
@@ -235,7 +235,7 @@ Partial Class Form1
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents cmdStartMerge As System.Windows.Forms.Button
     Friend WithEvents diagFile As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents cmdClear As System.Windows.Forms.Button
     Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
     Friend WithEvents cmdBrowseDest As System.Windows.Forms.Button
     Friend WithEvents diagSave As System.Windows.Forms.SaveFileDialog

@@ -34,7 +34,7 @@ Public Class Form1
         ResortInputList()
     End Function
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub cmdClear_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClear.Click
         lstPDFInput.Items.Clear()
     End Sub
 

@@ -138,7 +138,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ClearEmptiesTheList()
         Add(a, b)
-        CallForm("Button1_Click", form, EventArgs.Empty)
+        CallForm("cmdClear_Click", form, EventArgs.Empty)
         Assert.Empty(List.Items)
     End Sub
 End Class
